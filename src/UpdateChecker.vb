@@ -1,0 +1,81 @@
+''' <summary>
+''' Compares the text found at UpdateURL with controller.version. Any difference counts as an
+''' update, whichever side is newer.
+''' </summary>
+Public Class UpdateChecker
+    Public Event UpdatesExist()
+    Public Event NoUpdatesExist()
+    Public Event UpdateURLFailed()
+
+    Private Delegate Sub dEventThrower()
+
+    Private updateURL As String
+    Private systemVersion As String
+
+    Public Sub New()
+        Dim go As New clGlobalOption
+        Me.updateURL = go.UpdateURL
+        ' The automatic check runs only when enabled. It passes False, so it stays silent when
+        ' up to date or unreachable.
+        If go.CheckForNewVersion Then
+            Me.queueWork(False)
+        End If
+    End Sub
+
+    Public Sub checkForUpdates()
+        Me.queueWork(True)
+    End Sub
+
+    Private Sub queueWork(ByVal alertCannotConnect As Boolean)
+        ' This runs synchronously on the calling thread, and the download blocks until
+        ' WebClient returns or throws.
+        Me.checkUpdate(alertCannotConnect)
+    End Sub
+
+    Private Sub checkUpdate(ByVal state As Object)
+        Dim alertCannotConnect As Boolean = CType(state, Boolean)
+        Try
+            Dim wc As New System.Net.WebClient
+            Dim b() As Byte = wc.DownloadData(Me.updateURL)
+            Dim str As String = util.byte2string(b)
+            ' Line breaks are removed so a trailing newline in the published file is not seen
+            ' as a difference. Spaces are kept.
+            str = str.Replace(Chr(10), "")
+            str = str.Replace(Chr(13), "")
+            Dim c As New controller()
+
+            Dim objArray(-1) As Object
+            'don't want to go directly to the show methods because control will try to free itself before ShowDialog is called.
+            If str <> controller.version Then
+                Dim dlg As New dEventThrower(AddressOf showUpdatesExist)
+                controller.masterInvoke.Invoke(dlg, objArray)
+            Else
+                If alertCannotConnect Then
+                    Dim dlg2 As New dEventThrower(AddressOf showNoUpdatesExist)
+                    controller.masterInvoke.Invoke(dlg2, objArray)
+                End If
+            End If
+        Catch ex As Exception
+            If alertCannotConnect Then
+                Dim c As New controller()
+                Dim dlg3 As New dEventThrower(AddressOf showUpdateURLFailed)
+                Dim objArray(-1) As Object
+                controller.masterInvoke.Invoke(dlg3, objArray)
+            End If
+            'there must have been something wrong with the network.
+        End Try
+    End Sub
+
+    Private Shared Sub showUpdatesExist()
+        Dim frm As New frmUpdatesExist
+        frm.ShowDialog()
+    End Sub
+
+    Private Shared Sub showUpdateURLFailed()
+        MessageBox.Show("Could not connect to JTalk update site", "Network Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    End Sub
+
+    Private Shared Sub showNoUpdatesExist()
+        MessageBox.Show("You are running the latest version of JTalk", "JTalk up to date!", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+End Class

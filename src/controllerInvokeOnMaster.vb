@@ -1,0 +1,16 @@
+Option Explicit On 
+Option Strict On
+
+Public Class controllerInvokeOnMaster
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+End Class
