@@ -289,7 +289,7 @@ Partial Public Class MasterMDI
 
     Private Sub MasterMDI_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Closing the frame ends the whole application, not just this form.
-        Application.Exit()
+        controller.shutdown()
     End Sub
 
     Private Sub miAutoArrange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miAutoArrange.Click

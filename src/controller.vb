@@ -28,7 +28,13 @@ Public Class controller
         Application.Run()
     End Sub
 
+    Private Shared exiting As Boolean
+
     Public Shared Sub shutdown()
+        ' Mono raises the forms' Closing events again from inside Application.Exit, so the exit
+        ' runs once.
+        If exiting Then Return
+        exiting = True
         Application.Exit()
     End Sub
 

@@ -280,7 +280,7 @@ Public Class mainform
                 Me.buttons(r, c).ContextMenu.Site = New ButtonSite
                 Me.buttons(r, c).ContextMenu.Site.Name = CStr(r) & ":" & CStr(c)
 
-                info = Me.page.buttons.item(r, c)
+                info = Me.page(r, c)
                 Me.buttonTooltip.SetToolTip(Me.buttons(r, c), info.tooltip)
 
                 With Me.buttons(r, c)
@@ -371,7 +371,7 @@ Public Class mainform
                 With buttons(r, c)
                     Dim fsImage As System.IO.FileStream
                     If Not (.Image Is Nothing) Then
-                        info = Me.page.buttons(r, c)
+                        info = Me.page(r, c)
                         If info.allowResize Then
                             fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open)
                             .Image = util.ResizeImage(System.Drawing.Image.FromStream(fsImage), .Width - 8, .Height - 8)
@@ -395,7 +395,7 @@ Public Class mainform
         Dim info As clButtonInfo
 
         For c = 0 To 11
-            info = Me.functionPage.buttons(1, c)
+            info = Me.functionPage(1, c)
             Me.buttonTooltip.SetToolTip(Me.functionButtons(c), info.tooltip)
 
             With Me.functionButtons(c)

@@ -102,8 +102,8 @@ Public Class util
     End Function
 
     Public Shared Function IsTabletPC() As Boolean
-        If GetSystemMetrics(86) = 0 Then return False
         Try
+            If GetSystemMetrics(86) = 0 Then return False
             'Need Ink Picture and Ink Edit check to even look at tablet pc
             Dim p As New Microsoft.Ink.PenInputPanel()
             p.Dispose()

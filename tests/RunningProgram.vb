@@ -1,0 +1,164 @@
+Imports System.Threading
+
+''' <summary>
+''' Starts the program once, through controller.Main on a thread of its own with a new data folder,
+''' and lets the tests use it as a person would: calls run on the program's thread, and modal windows
+''' are found and answered from the test thread. What the speech engines say is collected.
+''' </summary>
+Friend Module RunningProgram
+    Private started As Boolean
+    Private programThread As Thread
+    Friend ReadOnly speech As New IO.StringWriter
+    Private ReadOnly answered As New List(Of Form)
+
+    Friend Sub start()
+        If started Then Return
+        started = True
+        Console.SetOut(New Echo(Console.Out))
+        newDataFolder()
+        programThread = New Thread(AddressOf controller.Main)
+        programThread.IsBackground = True
+        programThread.SetApartmentState(ApartmentState.STA)
+        programThread.Start()
+        waitFor(Function() controller.masterInvoke IsNot Nothing AndAlso controller.masterInvoke.IsHandleCreated AndAlso main() IsNot Nothing)
+    End Sub
+
+    ''' <summary>Ends the program as File > Exit does, after the last test.</summary>
+    Friend Sub [stop]()
+        If Not started Then Return
+        ui(Sub() controller.shutdown())
+        programThread.Join(10000)
+    End Sub
+
+    ''' <summary>Points the program at a new, empty data folder and returns it.</summary>
+    Friend Function newDataFolder() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "jtalk-test-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", folder)
+        Return folder
+    End Function
+
+    ''' <summary>Starts the program if needed, then loads the default configuration from a new data folder, as a first start does.</summary>
+    Friend Function freshStart() As String
+        start()
+        Dim folder As String = newDataFolder()
+        ui(Sub()
+               Dim c As New clConfig
+               c.reload()
+               controller.ctrlCommands.doLogout()
+               controller.display.value = ""
+           End Sub)
+        said()
+        Return folder
+    End Function
+
+    Friend Sub ui(ByVal a As Action)
+        controller.masterInvoke.Invoke(a)
+    End Sub
+
+    Friend Function ui(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(controller.masterInvoke.Invoke(f), T)
+    End Function
+
+    ''' <summary>Runs an action that opens a modal window, without waiting for it.</summary>
+    Friend Sub begin(ByVal a As Action)
+        controller.masterInvoke.BeginInvoke(a)
+    End Sub
+
+    Friend Sub waitFor(ByVal condition As Func(Of Boolean))
+        Dim deadline As Date = Date.UtcNow.AddSeconds(20)
+        Do Until condition()
+            If Date.UtcNow > deadline Then Throw New TimeoutException("the program did not get there")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>Waits for the next modal window (a dialog or a message box) and returns it.</summary>
+    Friend Function modal() As Form
+        Dim f As Form = Nothing
+        waitFor(Function()
+                    f = ui(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not answered.Contains(x)))
+                    Return f IsNot Nothing
+                End Function)
+        Return f
+    End Function
+
+    ''' <summary>Closes the next modal window with the given result and returns its caption.</summary>
+    Friend Function answer(ByVal result As DialogResult) As String
+        Dim f As Form = modal()
+        answered.Add(f)
+        Return ui(Function()
+                      f.DialogResult = result
+                      Return f.Text
+                  End Function)
+    End Function
+
+    ''' <summary>Fills in the next modal dialog and presses one of its buttons; returns the dialog.</summary>
+    Friend Function fillIn(ByVal fields As Action(Of Form), ByVal button As String) As Form
+        Dim f As Form = modal()
+        answered.Add(f)
+        ui(Sub()
+               fields(f)
+               find(Of Button)(f, button).PerformClick()
+           End Sub)
+        Return f
+    End Function
+
+    Friend Function find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return CType(parent.Controls.Find(name, True)(0), T)
+    End Function
+
+    Friend Function master() As MasterMDI
+        Return ui(Function() Application.OpenForms.OfType(Of MasterMDI).FirstOrDefault())
+    End Function
+
+    Friend Function main() As mainform
+        Return ui(Function() Application.OpenForms.OfType(Of mainform).FirstOrDefault())
+    End Function
+
+    ''' <summary>What the speech engines have said since the last call.</summary>
+    Friend Function said() As String
+        SyncLock speech
+            Dim s As String = speech.ToString()
+            speech.GetStringBuilder().Clear()
+            Return s
+        End SyncLock
+    End Function
+End Module
+
+''' <summary>Passes console output on and keeps a copy of it for said().</summary>
+Friend Class Echo
+    Inherits IO.TextWriter
+
+    Private ReadOnly original As IO.TextWriter
+
+    Friend Sub New(ByVal console As IO.TextWriter)
+        original = console
+    End Sub
+
+    Public Overrides ReadOnly Property Encoding() As Text.Encoding
+        Get
+            Return original.Encoding
+        End Get
+    End Property
+
+    Public Overrides Sub Write(ByVal value As Char)
+        SyncLock speech
+            speech.Write(value)
+        End SyncLock
+        original.Write(value)
+    End Sub
+End Class
+
+<CollectionDefinition("program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramFixture)
+End Class
+
+''' <summary>Keeps one running program for all the tests and ends it after them.</summary>
+Public Class ProgramFixture
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RunningProgram.stop()
+    End Sub
+End Class
