@@ -21,7 +21,19 @@ Friend Module RunningProgram
         programThread.SetApartmentState(ApartmentState.STA)
         programThread.Start()
         waitFor(Function() controller.masterInvoke IsNot Nothing AndAlso controller.masterInvoke.IsHandleCreated AndAlso main() IsNot Nothing)
+        ui(Sub()
+               Dim m As mainform = main()
+               Dim bar As StatusBar = find(Of StatusBar)(master(), "sbStatus")
+               startScreen = {m.Text, (m.MdiParent Is master()).ToString(),
+                   find(Of Panel)(m, "pnlIcons").Controls.Count & " buttons",
+                   Enumerable.Range(0, 12).Count(Function(c) m.Controls.Find("-1:" & c, True).Length = 1) & " keys",
+                   String.Join("|", find(Of ComboBox)(m, "cbVoices").Items.Cast(Of String)),
+                   bar.Panels(0).Text, bar.Panels(1).Text}
+           End Sub)
     End Sub
+
+    ''' <summary>What the program showed right after it started.</summary>
+    Friend startScreen As String()
 
     ''' <summary>Ends the program as File > Exit does, after the last test.</summary>
     Friend Sub [stop]()
@@ -44,8 +56,11 @@ Friend Module RunningProgram
         ui(Sub()
                Dim c As New clConfig
                c.reload()
+               controller.spCommands.setDefaultVoice()
+               controller.spCommands.changeVoice("SAPI: Stand-in Adult Female")
                controller.ctrlCommands.doLogout()
                controller.display.value = ""
+               controller.ctrlCommands.switchPage("Home")
            End Sub)
         said()
         Return folder
@@ -76,7 +91,7 @@ Friend Module RunningProgram
     Friend Function modal() As Form
         Dim f As Form = Nothing
         waitFor(Function()
-                    f = ui(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not answered.Contains(x)))
+                    f = ui(Function() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not answered.Contains(x)).OrderBy(Function(x) x.GetType().Name = "MessageBoxForm").LastOrDefault())
                     Return f IsNot Nothing
                 End Function)
         Return f
@@ -92,19 +107,25 @@ Friend Module RunningProgram
                   End Function)
     End Function
 
-    ''' <summary>Fills in the next modal dialog and presses one of its buttons; returns the dialog.</summary>
-    Friend Function fillIn(ByVal fields As Action(Of Form), ByVal button As String) As Form
-        Dim f As Form = modal()
-        answered.Add(f)
-        ui(Sub()
-               fields(f)
-               find(Of Button)(f, button).PerformClick()
-           End Sub)
+    ''' <summary>
+    ''' Fills in the next modal dialog and presses one of its buttons; returns the dialog. A dialog
+    ''' that stays open because its input is refused is passed back in as stillOpen.
+    ''' </summary>
+    Friend Function fillIn(ByVal fields As Action(Of Form), ByVal button As String, Optional ByVal stillOpen As Form = Nothing, Optional ByVal closes As Boolean = True) As Form
+        Dim f As Form = If(stillOpen, modal())
+        If closes Then answered.Add(f)
+        ui(Sub() fields(f))
+        begin(Sub() find(Of Button)(f, button).PerformClick())
         Return f
     End Function
 
     Friend Function find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return CType(parent.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>The button of the page shown, or with row -1 the function key, as the program names them.</summary>
+    Friend Function pageButton(ByVal row As Integer, ByVal column As Integer) As Button
+        Return CType(main().Controls.Find(row & ":" & column, True)(0), Button)
     End Function
 
     Friend Function master() As MasterMDI
@@ -157,6 +178,10 @@ End Class
 ''' <summary>Keeps one running program for all the tests and ends it after them.</summary>
 Public Class ProgramFixture
     Implements IDisposable
+
+    Public Sub New()
+        RunningProgram.start()
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         RunningProgram.stop()
