@@ -38,7 +38,8 @@ Public Class vocabularyValidator
             If Not checkWords(str, pnt, cat, incomplete) Then Return False
             advancePastSeperator(str, pnt)
         Next
-        Return True
+        ' Text left over once every category has matched lies outside the sentence.
+        Return pnt >= str.Length
     End Function
 
     Private Shared Function checkWords(ByVal str As String, ByRef start As Integer, ByVal category As String, ByVal incomplete As Boolean) As Boolean

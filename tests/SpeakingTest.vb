@@ -67,7 +67,7 @@ Public Class SpeakingTest
         choose("hello")
         choose("world")
         Assert.Equal("Spell Check", answer(DialogResult.OK))
-        Assert.Equal("hello world", ui(Function() find(Of TextBox)(main(), "txtText").Text))
+        waitFor(Function() ui(Function() find(Of TextBox)(main(), "txtText").Text) = "hello world")
         ui(Sub() controller.ctrlCommands.speakSpell())
         Assert.Equal("SAPI: Stand-in Adult Female: <SPELL>hello world</SPELL>" & Environment.NewLine, said())
     End Sub
