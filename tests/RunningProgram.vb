@@ -119,6 +119,34 @@ Friend Module RunningProgram
         Return f
     End Function
 
+    ''' <summary>The menu item of a window's menu bar with the given caption.</summary>
+    Friend Function menu(ByVal window As Form, ByVal caption As String) As MenuItem
+        Dim items As New Queue(Of MenuItem)(window.Menu.MenuItems.Cast(Of MenuItem))
+        Do While items.Count > 0
+            Dim item As MenuItem = items.Dequeue()
+            If item.Text = caption Then Return item
+            For Each child As MenuItem In item.MenuItems
+                items.Enqueue(child)
+            Next
+        Loop
+        Return Nothing
+    End Function
+
+    ''' <summary>Types a full path into the open file dialog and confirms it.</summary>
+    Friend Sub chooseFile(ByVal path As String)
+        Dim dialog As Form = modal()
+        answered.Add(dialog)
+        ui(Sub()
+               Dim box As ComboBox = allControls(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+               box.Text = path
+           End Sub)
+        begin(Sub() allControls(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick())
+    End Sub
+
+    Private Function allControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(allControls(c)))
+    End Function
+
     Friend Function find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return CType(parent.Controls.Find(name, True)(0), T)
     End Function
@@ -126,6 +154,17 @@ Friend Module RunningProgram
     ''' <summary>The button of the page shown, or with row -1 the function key, as the program names them.</summary>
     Friend Function pageButton(ByVal row As Integer, ByVal column As Integer) As Button
         Return CType(main().Controls.Find(row & ":" & column, True)(0), Button)
+    End Function
+
+    ''' <summary>The texts of the frame's status bar: remote users, then login.</summary>
+    Friend Function status() As String()
+        Return ui(Function() find(Of StatusBar)(master(), "sbStatus").Panels.Cast(Of StatusBarPanel).Take(2).Select(Function(p) p.Text).ToArray())
+    End Function
+
+    ''' <summary>A button of a page as the settings hold it.</summary>
+    Friend Function cell(ByVal page As String, ByVal row As Integer, ByVal column As Integer) As clButtonInfo
+        Dim p As New clPage(page)
+        Return p(row, column)
     End Function
 
     Friend Function master() As MasterMDI
