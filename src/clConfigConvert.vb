@@ -225,7 +225,7 @@ Public Class clConfigConvert
     End Sub
 
     ''' <summary>
-    ''' Replaces each picture path with a content-hash name copied into the application data folder.
+    ''' Replaces each picture path with a content-hash name copied into the image folder.
     ''' Any error, or a file whose hash or extension is missing, clears the picture.
     ''' </summary>
     Private Shared Sub convert1_41to1_42()
@@ -256,8 +256,8 @@ Public Class clConfigConvert
         If Not (hash = Nothing) And Not (extname = Nothing) Then
             ' The name comes from the file's content, so identical pictures are stored once and an
             ' existing copy is not written again. For example, dog.png with hash H becomes H.png.
-            If Not FileUtil.checkFileExist(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\" + hash + "." + extname) Then
-                FileUtil.copyFile(filename, Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\" + hash + "." + extname)
+            If Not FileUtil.checkFileExist(FileUtil.getImageDirectory + hash + "." + extname) Then
+                FileUtil.copyFile(filename, FileUtil.getImageDirectory + hash + "." + extname)
             End If
             Return hash + "." + extname
         End If

@@ -127,8 +127,8 @@ Public Class frmRemoteDisplay
     Private Sub frmRemoteDisplay_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
 
         ' Without a server there is nothing to mirror, so the form closes instead of staying
-        ' shown.
-        If server Is Nothing Then
+        ' shown. Hiding while it closes changes visibility too, and needs no second close.
+        If server Is Nothing And Me.Visible Then
             Me.Close()
         End If
 
