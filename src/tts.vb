@@ -217,6 +217,8 @@ nextWord:
         Dim abbrevKey As String
         For Each s In clAbbreviation.abbreviations(engine)
             ab = New clAbbreviation(s, engine)
+            ' Each abbreviation goes only into the table for its own case rule.
+            If ab.caseSensitive <> caseSensitive Then Continue For
             ' Case-insensitive keys are lowercased, matching the LCase applied at lookup.
             If caseSensitive Then abbrevKey = s Else abbrevKey = LCase(s)
             If hash.ContainsKey(abbrevKey) Then hash.Remove(abbrevKey)
