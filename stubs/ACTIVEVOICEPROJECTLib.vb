@@ -4,7 +4,6 @@
 Namespace ACTIVEVOICEPROJECTLib
 
     Public Class DirectSS
-        Private ReadOnly manufacturers() As String = {"Stand-in", "Stand-in"}
         Private ReadOnly modes() As String = {"Child", "Elder"}
 
         Public Property SuppressExceptions() As Short
@@ -33,7 +32,7 @@ Namespace ACTIVEVOICEPROJECTLib
         End Property
 
         Public Function MfgName(ByVal index As Integer) As String
-            Return manufacturers(index - 1)
+            Return "Stand-in"
         End Function
 
         Public Function ModeName(ByVal index As Integer) As String
@@ -41,11 +40,15 @@ Namespace ACTIVEVOICEPROJECTLib
         End Function
 
         Public Sub Speak(ByVal text As String)
-            If text <> "" Then Console.WriteLine("SAPI4: " & MfgName(CurrentMode) & " " & ModeName(CurrentMode) & ": " & text)
+            If text <> "" Then say(text)
         End Sub
 
         Public Sub AudioReset()
-            Console.WriteLine("SAPI4: " & MfgName(CurrentMode) & " " & ModeName(CurrentMode) & ": [stopped]")
+            say("[stopped]")
+        End Sub
+
+        Private Sub say(ByVal text As String)
+            Console.WriteLine("SAPI4: " & MfgName(CurrentMode) & " " & ModeName(CurrentMode) & ": " & text)
         End Sub
     End Class
 

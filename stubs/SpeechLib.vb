@@ -93,24 +93,16 @@ Namespace SpeechLib
 
     Public Class SpVoice
         Private ReadOnly voices As New ArrayList
-        Private current As SpObjectToken
         Private ReadOnly state As New SpeechVoiceStatus
 
         Public Sub New()
             voices.Add(New SpObjectToken("Stand-in Adult Female"))
             voices.Add(New SpObjectToken("Stand-in Adult Male"))
-            current = CType(voices(0), SpObjectToken)
+            Voice = CType(voices(0), SpObjectToken)
             Volume = 100
         End Sub
 
         Public Property Voice() As SpObjectToken
-            Get
-                Return current
-            End Get
-            Set(ByVal value As SpObjectToken)
-                current = value
-            End Set
-        End Property
 
         Public Property Volume() As Integer
 
@@ -127,14 +119,14 @@ Namespace SpeechLib
         Public Function Speak(ByVal text As String, ByVal flags As SpeechVoiceSpeakFlags) As Integer
             state.queued += 1
             If (flags And SpeechVoiceSpeakFlags.SVSFlagsAsync) = 0 Then state.finished = state.queued
-            If text <> "" Then Console.WriteLine("SAPI: " & current.GetDescription(0) & ": " & text)
+            If text <> "" Then Console.WriteLine("SAPI: " & Voice.GetDescription(0) & ": " & text)
             Return state.queued
         End Function
 
         Public Function Skip(ByVal type As String, ByVal numItems As Integer) As Integer
             If state.finished < state.queued Then
                 state.finished += 1
-                Console.WriteLine("SAPI: " & current.GetDescription(0) & ": [stopped]")
+                Console.WriteLine("SAPI: " & Voice.GetDescription(0) & ": [stopped]")
             End If
             Return 0
         End Function

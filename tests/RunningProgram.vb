@@ -50,9 +50,9 @@ Friend Module RunningProgram
     End Function
 
     ''' <summary>Starts the program if needed, then loads the default configuration from a new data folder, as a first start does.</summary>
-    Friend Function freshStart() As String
+    Friend Sub freshStart()
         start()
-        Dim folder As String = newDataFolder()
+        newDataFolder()
         ui(Sub()
                Dim c As New clConfig
                c.reload()
@@ -63,8 +63,7 @@ Friend Module RunningProgram
                controller.ctrlCommands.switchPage("Home")
            End Sub)
         said()
-        Return folder
-    End Function
+    End Sub
 
     Friend Sub ui(ByVal a As Action)
         controller.masterInvoke.Invoke(a)
