@@ -38,6 +38,9 @@ Friend Module RunningProgram
     ''' <summary>Ends the program as File > Exit does, after the last test.</summary>
     Friend Sub [stop]()
         If Not started Then Return
+        ' The program leaves closed dialogs to the finalizer, which on Mono fails at process exit
+        ' when it finds their owner already gone; they are disposed while the program still runs.
+        ui(Sub() answered.ForEach(Sub(f) f.Dispose()))
         ui(Sub() controller.shutdown())
         programThread.Join(10000)
     End Sub
