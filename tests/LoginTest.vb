@@ -4,7 +4,7 @@ Public Class LoginTest
     Public Sub ASetPasswordGuardsDialogsRefusesAWrongOneAndTheStatusBarFollows()
         freshStart()
         begin(Sub() menu(master(), "Set Login &Password").PerformClick())
-        fillIn(Sub(f) find(Of TextBox)(f, "txtPassword").Text = "secret", "btnOK")
+        fillIn(Sub(f) find(Of TextBox)(f, "txtPassword").Text = "secret", "btnLogin")
         Assert.Equal("The password has been changed", answer(DialogResult.OK))
         Assert.Equal({"No remote users are connected", "Logged In"}, status())
         ui(Sub() menu(master(), "&Log Out").PerformClick())
