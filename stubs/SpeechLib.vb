@@ -119,14 +119,14 @@ Namespace SpeechLib
         Public Function Speak(ByVal text As String, ByVal flags As SpeechVoiceSpeakFlags) As Integer
             state.queued += 1
             If (flags And SpeechVoiceSpeakFlags.SVSFlagsAsync) = 0 Then state.finished = state.queued
-            If text <> "" Then Console.WriteLine("SAPI: " & Voice.GetDescription(0) & ": " & text)
+            If text <> "" Then say(text)
             Return state.queued
         End Function
 
         Public Function Skip(ByVal type As String, ByVal numItems As Integer) As Integer
             If state.finished < state.queued Then
                 state.finished += 1
-                Console.WriteLine("SAPI: " & Voice.GetDescription(0) & ": [stopped]")
+                say("[stopped]")
             End If
             Return 0
         End Function
@@ -134,6 +134,10 @@ Namespace SpeechLib
         Public Function WaitUntilDone(ByVal msTimeout As Integer) As Boolean
             Return state.RunningState = SpeechRunState.SRSEDone
         End Function
+
+        Private Sub say(ByVal text As String)
+            Console.WriteLine("SAPI: " & Voice.GetDescription(0) & ": " & text)
+        End Sub
     End Class
 
     Public Class SpVoiceClass
