@@ -51,6 +51,7 @@ Public Class ControllerCommands
         Dim dialog As New frmConfigButton()
         dialog.configButton(bi)
         dialog.ShowDialog()
+        dialog.Dispose()
         RaiseEvent changePage(page)
     End Sub
 
@@ -62,6 +63,7 @@ Public Class ControllerCommands
         Dim dialog As New frmConfigPage()
         dialog.configPage(New clPage(strPage))
         dialog.ShowDialog()
+        dialog.Dispose()
         RaiseEvent changePage(page) 
     End Sub
 
@@ -71,6 +73,7 @@ Public Class ControllerCommands
         If login.loggedIn = False Then Return
         Dim dialog As New frmAbbreviations()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     'Displays Page Options
@@ -79,6 +82,7 @@ Public Class ControllerCommands
         If login.loggedIn = False Then Return
         Dim dialog As New frmPageOptions()
         dialog.ShowDialog()
+        dialog.Dispose()
         RaiseEvent pageOptionsChanged()
     End Sub
 
@@ -88,6 +92,7 @@ Public Class ControllerCommands
         If login.loggedIn = False Then Return
         Dim dialog As New frmGlobalOptions()
         dialog.ShowDialog()
+        dialog.Dispose()
         RaiseEvent globalOptionsChanged()
     End Sub
 
@@ -97,6 +102,7 @@ Public Class ControllerCommands
         If login.loggedIn = False Then Return
         Dim dialog As New frmVocabulary()
         dialog.ShowDialog()
+        dialog.Dispose()
         RaiseEvent vocabularyChanged()
     End Sub
 
@@ -150,11 +156,13 @@ Public Class ControllerCommands
 
     Public Sub goBack()
         If navigation.Count > 0 Then
+            Dim current As String = page
             page = CStr(navigation.Pop())
             If isProtectedPage(page) Then
                 doLogin()
                 If login.loggedIn = False Then 
                     navigation.Push(page)
+                    page = current
                     Return
                 End If
             End If
@@ -190,6 +198,7 @@ Public Class ControllerCommands
         If login.loggedIn = False Then Return
         Dim page As New frmNewPage()        
         page.ShowDialog()
+        page.Dispose()
     End Sub
 
     Public Sub setPassword()

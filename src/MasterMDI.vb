@@ -116,15 +116,15 @@ Partial Public Class MasterMDI
         Dim itm As MenuItem = CType(sender, MenuItem)
         Dim childForm As Form
         Dim nameCounter As Integer = 0
-        Dim lastName As String = ""
+        Dim winNames As New Hashtable
         For Each childForm In MdiChildren
             If childForm.Visible Then
                 Dim name As String = childForm.Text
-                If lastName = name Then
-                    nameCounter = nameCounter + 1
+                ' Counted as updateWindowMenuItems counts: the second window of a title is "(2)".
+                nameCounter = CInt(winNames(name)) + 1
+                winNames(name) = nameCounter
+                If nameCounter > 1 Then
                     name = name + " (" + nameCounter.ToString + ")"
-                Else
-                    nameCounter = 0
                 End If
                 If name = itm.Text Then
                     childForm.Activate()

@@ -27,9 +27,9 @@ Public Class UpdateChecker
     End Sub
 
     Private Sub queueWork(ByVal alertCannotConnect As Boolean)
-        ' This runs synchronously on the calling thread, and the download blocks until
-        ' WebClient returns or throws.
-        Me.checkUpdate(alertCannotConnect)
+        ' The download runs on a pool thread, so a slow or unreachable site does not hold up the
+        ' calling thread; its answers come back through controller.masterInvoke.
+        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf Me.checkUpdate, alertCannotConnect)
     End Sub
 
     Private Sub checkUpdate(ByVal state As Object)

@@ -238,7 +238,7 @@ Public Class clExportImport
                 row.allowResize = "True"
             End Try
             Try
-                row.backcolor = rowConfig.backcolor
+                row.backcolor = CLng(doneColor.Item(rowConfig.backcolor))
             Catch ex As StrongTypingException
                 ' A missing backcolor is replaced by the control default back colour, saved as a
                 ' colour row.

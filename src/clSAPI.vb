@@ -166,8 +166,8 @@ Public Class clSAPI
             lTargetString = txt
         End If
         ' The \b on both sides limits matches to whole words: "g" matches in "5 g" but not in
-        ' "go".
-        r = New Regex("\b" & src & "\b")
+        ' "go". src is escaped, so a "." or "+" in it matches only itself.
+        r = New Regex("\b" & Regex.Escape(src) & "\b")
         mc = r.Matches(lTargetString)
         ' Matches are replaced from last to first, so edits never shift the indexes of matches not
         ' yet handled. With "a b a" and "a" mapped to "xyz", the match at 4 is replaced before the

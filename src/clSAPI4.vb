@@ -88,9 +88,11 @@ Public Class clSAPI4
 
         config = New clConfig
         speech = New ACTIVEVOICEPROJECTLib.DirectSSClass
-        ' This starts on the first engine mode, and voiceIndex is kept in step.
+        ' This starts on the first engine mode, and voiceIndex is kept in step. volumeLevel
+        ' starts at that mode's own level, as the voice setter reads it.
         speech.CurrentMode = 1
         Me.voiceIndex = 1
+        If speech.MaxVolumeLeft > speech.MaxVolumeRight Then volumeLevel = speech.VolumeLeft Else volumeLevel = speech.VolumeRight
 
         speech.Initialized = CType(1, Short)
         speech.Speak("")

@@ -27,7 +27,7 @@ Public Class FileUtil
 
     Public Shared Function checkFileExist(ByVal filename As String) As Boolean
         Try
-            Dim fs As New FileStream(filename, FileMode.Open)
+            Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
             fs.Close()
             Return True
         Catch e As Exception
@@ -122,8 +122,8 @@ Public Class FileUtil
     Public Shared Sub stringToFile(ByVal filename As String, ByVal str As String)
         Dim fs As FileStream
         Try
-            fs = New FileStream(filename, FileMode.Create)
             Dim bytes As Byte() = Convert.FromBase64String(str)
+            fs = New FileStream(filename, FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
         Catch ex As Exception

@@ -16,6 +16,7 @@ Public Class frmAbbreviations
     Private voice As tts = New tts(config)
     Private [global] As New clGlobalOption
     Private loadedAbbreviation As String
+    Private loadedEngine As String
 
     Public Sub New()
         MyBase.New()
@@ -41,6 +42,7 @@ Public Class frmAbbreviations
         Dim abbreviations As String()
         lstAbbreviation.Items.Clear()
         abbreviations = clAbbreviation.abbreviations(cbEngineType.Text)
+        loadedEngine = cbEngineType.Text
         lstAbbreviation.Items.AddRange(abbreviations)
         lstAbbreviation.ClearSelected()
         loadedAbbreviation = ""
@@ -295,9 +297,15 @@ Public Class frmAbbreviations
     End Sub
 
     Private Sub cbEngineType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbEngineType.SelectedIndexChanged
+        'if no change, abort immediately
+        If cbEngineType.Text = loadedEngine Then Exit Sub
+
         'if we have a current shortcut and unsaved changes, check we want to proceed
         If ((txtAbbreviation.Text <> "") Or (ieText.Text <> "")) And (changed) Then
             If Not cancelOK() Then
+                ' Restoring the engine raises this event again; the first check then exits
+                ' because the engine matches the loaded one.
+                cbEngineType.Text = loadedEngine
                 Exit Sub
             End If
         End If

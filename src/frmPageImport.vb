@@ -31,7 +31,7 @@ Public Class frmPageImport
     Private Sub frmPageImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cbPage.Items.Clear()
         cbPage.Items.AddRange(clPage.getPages)
-        cbPage.SelectedValue = cbPage.Items(0)
+        cbPage.SelectedIndex = 0
     End Sub
 
     ''' <summary>

@@ -88,9 +88,10 @@ Public Class frmRemoteDisplay
         If Not server Is Nothing Then
             server.sendDisconnect()
         End If
-        ' Clearing a WithEvents field also detaches its handlers, so no server events arrive after
-        ' closing.
+        ' Clearing a WithEvents field also detaches its handlers, so no server or option events
+        ' arrive after closing.
         server = Nothing
+        ctrlCommands = Nothing
 
     End Sub
 

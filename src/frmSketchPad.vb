@@ -126,6 +126,8 @@ Public Class frmSketchPad
             i += 50
             e.Graphics.DrawLine(LightBlue, 0, i, ipCanvas.Width - 1, i)
         Loop
+        White.Dispose()
+        LightBlue.Dispose()
 
     End Sub
 

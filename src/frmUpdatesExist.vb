@@ -13,6 +13,7 @@ Public Class frmUpdatesExist
         ' The link opens exactly this text, so the address from clGlobalOption doubles as the
         ' target.
         llURL.Text = g.JTalkURL
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click

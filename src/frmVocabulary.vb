@@ -27,6 +27,7 @@ Public Class frmVocabulary
         ' No prompt from other panes, since their changes are already saved.
         If lastPane Is tpSentences Then                                     'If user is in sentence pane
             If Not sentenceAllowClose() Then Exit Sub                   'But sentence structure is not saved, ask him if ok to lose changes
+            sentenceStructureUpdated = False                            'He agreed, so Closing does not ask again
         End If
         Me.Close()
     End Sub
@@ -294,7 +295,7 @@ Public Class frmVocabulary
             MessageBox.Show("You must first select a category to remove", "Cannot remove category from sentence structure", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        lbSentenceStructure.Items.Remove(lbSentenceStructure.SelectedItem)                      'Remove selected category
+        lbSentenceStructure.Items.RemoveAt(lbSentenceStructure.SelectedIndex)                   'Remove selected category
         sentenceStructureUpdated = True
     End Sub
 

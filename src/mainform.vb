@@ -292,10 +292,13 @@ Public Class mainform
                     Dim fsImage As System.IO.FileStream
                     If info.image <> "" Then
                         Try
-                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open)
-                            .Image = System.Drawing.Image.FromStream(fsImage)
+                            ' Opened for reading only, and copied so that the picture outlives the
+                            ' stream.
+                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open, IO.FileAccess.Read)
+                            .Image = New Bitmap(System.Drawing.Image.FromStream(fsImage))
                             fsImage.Close()
                         Catch e As Exception
+                            If Not fsImage Is Nothing Then fsImage.Close()
                             .Image = Nothing
                         End Try
                     End If
@@ -373,12 +376,12 @@ Public Class mainform
                     If Not (.Image Is Nothing) Then
                         info = Me.page(r, c)
                         If info.allowResize Then
-                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open)
+                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open, IO.FileAccess.Read)
                             .Image = util.ResizeImage(System.Drawing.Image.FromStream(fsImage), .Width - 8, .Height - 8)
                             fsImage.Close()
                         Else
-                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open)
-                            .Image = System.Drawing.Image.FromStream(fsImage)
+                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open, IO.FileAccess.Read)
+                            .Image = New Bitmap(System.Drawing.Image.FromStream(fsImage))
                             fsImage.Close()
                         End If
                     End If
@@ -408,16 +411,17 @@ Public Class mainform
                 If info.image <> "" Then
                     Try
                         If info.allowResize Then
-                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open)
+                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open, IO.FileAccess.Read)
                             .Image = util.ResizeImage(System.Drawing.Image.FromStream(fsImage), .Width - 8, .Height - 8)
                             fsImage.Close()
                         Else
-                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open)
-                            .Image = System.Drawing.Image.FromStream(fsImage)
+                            fsImage = New System.IO.FileStream(info.image, IO.FileMode.Open, IO.FileAccess.Read)
+                            .Image = New Bitmap(System.Drawing.Image.FromStream(fsImage))
                             fsImage.Close()
                         End If
                     Catch e As Exception
-
+                        If Not fsImage Is Nothing Then fsImage.Close()
+                        .Image = Nothing
                     End Try
                 Else
                     .Image = Nothing
@@ -428,7 +432,14 @@ Public Class mainform
     End Sub
 
     Private Sub clearButtons()
-
+        ' The old buttons go, with the context menus and pictures that disposing a button leaves.
+        For Each btn As System.Windows.Forms.Button In Me.buttons
+            If Not btn Is Nothing Then
+                btn.ContextMenu.Dispose()
+                If Not btn.Image Is Nothing Then btn.Image.Dispose()
+                btn.Dispose()
+            End If
+        Next
         Me.pnlIcons.Controls.Clear()
 
     End Sub

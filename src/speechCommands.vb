@@ -43,7 +43,7 @@ Public Class speechCommands
     Public Sub speakCurrentLine()
         Dim e As Integer
         Dim s As Integer = display.selectionStart
-        Dim l As Integer = display.value.Substring(0, s).LastIndexOf(Chr(13)) + 1
+        Dim l As Integer = display.value.Substring(0, s).LastIndexOf(Chr(10)) + 1
         Dim strSpeak As String
         Dim ln As String = display.value.Substring(l)
         e = ln.IndexOf(Chr(13))

@@ -19,7 +19,7 @@ Public Class speechDisplay
                     throwTextChanged()
                 Else
                     throwTextChanged()
-                    Me.setSelectionBounds(iSelectionStart, iSelectionLength)
+                    throwSelectionPointChanged()
                     throwInvalidInput()
                 End If
             Else

@@ -167,7 +167,10 @@ Public Class tts
         ' Consecutive word boundaries split the text into alternating word and non-word runs,
         ' including whitespace and punctuation.
         mc = System.Text.RegularExpressions.Regex.Matches(strIn, "\b")
-        ' mc will include whitespace and punctuation
+        ' mc will include whitespace and punctuation. Text before the first boundary, or all of
+        ' it when there is none, passes through unexpanded.
+        If mc.Count = 0 Then Return speech.makeSafe(strIn)
+        sb.Append(speech.makeSafe(Left(strIn, mc(0).Index)))
         For i = 0 To mc.Count - 1
             If i < mc.Count - 1 Then
                 ' Spans are tried longest first, from the farthest boundary back toward i+1. For

@@ -1,6 +1,7 @@
 ' Stand-in for ACTIVEVOICEPROJECTLib, the SAPI 4 DirectSS speech engine, which is not on this
 ' machine. It holds only the members clSAPI4 calls. Speak writes the text it is given as one line on
-' standard output, prefixed with the engine and the current mode, so a run shows what would be heard.
+' standard output, prefixed with the engine and the current mode, so a run shows what would be heard;
+' with both channels at volume 0 nothing is heard and nothing is written.
 Namespace ACTIVEVOICEPROJECTLib
 
     Public Class DirectSS
@@ -40,7 +41,7 @@ Namespace ACTIVEVOICEPROJECTLib
         End Function
 
         Public Sub Speak(ByVal text As String)
-            If text <> "" Then say(text)
+            If text <> "" And (VolumeLeft > 0 Or VolumeRight > 0) Then say(text)
         End Sub
 
         Public Sub AudioReset()

@@ -16,6 +16,7 @@ Public Class ExportImportTest
                Dim home As New clPage("Home")
                home(0, 0).text = "Pic"
                home(0, 0).image = picture
+               home(0, 0).backcolor = Color.Red
                home(0, 0).saveChanges()
                clPage.createPage("Food")
                home.saveChanges()
@@ -45,6 +46,8 @@ Public Class ExportImportTest
         Assert.Equal("Pic", ui(Function() cell("Home", 0, 0).text))
 
         freshStart()
+        ' A colour of this folder's own takes the ID that red has in the file.
+        ui(Sub() cell("Home", 1, 1).backcolor = Color.Green)
         begin(Sub() menu(master(), "&Import Configuration").PerformClick())
         chooseFile(IO.Path.Combine(folder, "home.jp"))
         fillIn(Sub(f)
@@ -55,8 +58,14 @@ Public Class ExportImportTest
         ui(Sub()
                Dim copy As clButtonInfo = cell("Copy", 0, 0)
                Assert.Equal("Pic", copy.text)
+               Assert.Equal(Color.Red.ToArgb(), copy.backcolor.ToArgb())
                Assert.True(IO.File.Exists(copy.image))
                Assert.False(clPage.pageExists("Food"))
+               ' A picture that another program has open for reading still shows.
+               Using reader As New IO.FileStream(copy.image, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+                   controller.ctrlCommands.switchPage("Copy")
+               End Using
+               Assert.NotNull(pageButton(0, 0).Image)
            End Sub)
     End Sub
 

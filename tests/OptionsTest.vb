@@ -54,9 +54,22 @@ Public Class OptionsTest
                find(Of Button)(dialog, "btnPreview").PerformClick()
                find(Of Button)(dialog, "btnOk").PerformClick()
                Assert.Equal({"brb"}, find(Of ListBox)(dialog, "lstAbbreviation").Items.Cast(Of String))
+               find(Of TextBox)(dialog, "txtAbbreviation").Text = "afk"
+           End Sub)
+        Dim choosing As IAsyncResult = begin(Sub() find(Of ComboBox)(dialog, "cbEngineType").Text = "SAPI4")
+        Assert.Equal("Pending Changes Found", answer(DialogResult.No))
+        choosing.AsyncWaitHandle.WaitOne()
+        Assert.Equal({"SAPI", "afk"}, ui(Function() {find(Of ComboBox)(dialog, "cbEngineType").Text, find(Of TextBox)(dialog, "txtAbbreviation").Text}))
+        choosing = begin(Sub() find(Of ComboBox)(dialog, "cbEngineType").Text = "SAPI4")
+        answer(DialogResult.Yes)
+        choosing.AsyncWaitHandle.WaitOne()
+        ui(Sub()
+               find(Of RichTextBox)(dialog, "ieText").Text = "away"
+               find(Of Button)(dialog, "btnPreview").PerformClick()
+               find(Of Button)(dialog, "btnCancel").PerformClick()
                find(Of Button)(dialog, "btnExit").PerformClick()
            End Sub)
-        Assert.Equal("SAPI: Stand-in Adult Female: be right back" & Environment.NewLine, said())
+        Assert.Equal("SAPI: Stand-in Adult Female: be right back" & Environment.NewLine & "SAPI4: Stand-in Child: away" & Environment.NewLine, said())
         ui(Sub()
                controller.spCommands.speakPhrase("brb soon")
                controller.spCommands.changeVoice("SAPI4: Stand-in Child")
@@ -84,10 +97,12 @@ Public Class OptionsTest
                Next
                tabs.SelectedIndex = 2
                find(Of ComboBox)(dialog, "cbSentenceName").Text = "simple"
-               For Each category As String In {"subject", "verb"}
+               For Each category As String In {"subject", "verb", "subject"}
                    find(Of ListBox)(dialog, "lbSentenceVocabularyCategories").SelectedItem = category
                    find(Of Button)(dialog, "btnSentenceAppend").PerformClick()
                Next
+               find(Of ListBox)(dialog, "lbSentenceStructure").SelectedIndex = 2
+               find(Of Button)(dialog, "btnSentenceDeleteWord").PerformClick()
                find(Of Button)(dialog, "btnSentenceSave").PerformClick()
                find(Of Button)(dialog, "btnOK").PerformClick()
            End Sub)

@@ -14,11 +14,13 @@ Public Class PagesTest
                home(0, 0).command = "Navigate"
                home(0, 0).navigation = "Food"
            End Sub)
-        begin(Sub() pageButton(0, 0).PerformClick())
+        Dim homeButton As Button = ui(Function() pageButton(0, 0))
+        begin(Sub() homeButton.PerformClick())
         fillIn(Sub(f) find(Of TextBox)(f, "txtPassword").Text = "wrong", "btnLogin")
         Assert.Equal("Invalid Password", answer(DialogResult.OK))
         fillIn(Sub(f) find(Of TextBox)(f, "txtPassword").Text = "pw", "btnLogin")
         waitFor(Function() ui(Function() main().Text) = "Food")
+        Assert.True(ui(Function() homeButton.IsDisposed))
         ui(Sub() controller.ctrlCommands.goBack())
         Assert.Equal("Home", ui(Function() main().Text))
     End Sub

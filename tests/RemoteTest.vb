@@ -53,6 +53,10 @@ Public Class WindowsTest
                Assert.Equal({New Point(0, 0), New Point(0, 120)}, {mirror.Location, main().Location})
                window.MenuItems(4).PerformClick()
                Assert.Same(main(), master().ActiveMdiChild)
+               mirror.Text = "Home"
+               Assert.Equal({"Home", "Home (2)"}, window.MenuItems.Cast(Of MenuItem).Skip(4).Select(Function(i) i.Text))
+               window.MenuItems(5).PerformClick()
+               Assert.Same(mirror, master().ActiveMdiChild)
            End Sub)
         RemoteTest.closeMirror(mirror)
     End Sub

@@ -36,12 +36,13 @@ Public Class RulesTest
                    ab.caseSensitive = Boolean.Parse(entry(3))
                    ab.saveChanges()
                Next
-               controller.spCommands.speakPhrase("NY ny BTW btwx New York New")
+               controller.spCommands.speakPhrase("(NY ny BTW btwx New York New")
                controller.spCommands.changeVoice("SAPI4: Stand-in Child")
                controller.spCommands.speakPhrase("BTW")
+               controller.spCommands.speakPhrase("?!")
            End Sub)
-        Assert.Equal("SAPI: Stand-in Adult Female: New York ny by-the-way btwx the Big Apple Old" & Environment.NewLine &
-                     "SAPI4: Stand-in Child: by the way" & Environment.NewLine, said())
+        Assert.Equal("SAPI: Stand-in Adult Female: (New York ny by-the-way btwx the Big Apple Old" & Environment.NewLine &
+                     "SAPI4: Stand-in Child: by the way" & Environment.NewLine & "SAPI4: Stand-in Child: ?!" & Environment.NewLine, said())
     End Sub
 
     <Fact>

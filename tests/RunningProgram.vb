@@ -76,10 +76,10 @@ Friend Module RunningProgram
         Return CType(controller.masterInvoke.Invoke(f), T)
     End Function
 
-    ''' <summary>Runs an action that opens a modal window, without waiting for it.</summary>
-    Friend Sub begin(ByVal a As Action)
-        controller.masterInvoke.BeginInvoke(a)
-    End Sub
+    ''' <summary>Runs an action that opens a modal window, without waiting for it; the result tells when it has ended.</summary>
+    Friend Function begin(ByVal a As Action) As IAsyncResult
+        Return controller.masterInvoke.BeginInvoke(a)
+    End Function
 
     Friend Sub waitFor(ByVal condition As Func(Of Boolean))
         Dim deadline As Date = Date.UtcNow.AddSeconds(20)

@@ -19,7 +19,14 @@ Public Class UpdateTest
     <Fact>
     Public Sub CheckForUpdatesComparesTheServedVersionWithThisOne()
         freshStart()
+        Dim slow As New Sockets.TcpListener(IPAddress.Loopback, 8000)
+        slow.Start()
         begin(Sub() menu(master(), "Check for &Updates").PerformClick())
+        Using request As Sockets.TcpClient = slow.AcceptTcpClient()
+            ' The site has not answered, and the window still does its work.
+            Assert.True(begin(Sub() Return).AsyncWaitHandle.WaitOne(5000))
+        End Using
+        slow.Stop()
         Assert.Equal("Network Error", answer(DialogResult.OK))
         Using listener As HttpListener = serve(controller.version)
             begin(Sub() menu(master(), "Check for &Updates").PerformClick())
