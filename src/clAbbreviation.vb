@@ -65,9 +65,9 @@ Public Class clAbbreviation
         Dim abs As New ArrayList
         ' Only current rows for this engine are returned, so deleted rows are excluded. The
         ' list is sorted by shortform.
-        Dim i As DataView = New DataView(clConfig.dsConfig.abbreviation, "engineType = '" & util.quoteString(engineType) & "'", "shortform", DataViewRowState.CurrentRows)
+        Dim view As DataView = New DataView(clConfig.dsConfig.abbreviation, "engineType = '" & util.quoteString(engineType) & "'", "shortform", DataViewRowState.CurrentRows)
         Dim drv As DataRowView
-        Dim enu As IEnumerator = i.GetEnumerator()
+        Dim enu As IEnumerator = view.GetEnumerator()
         Dim elm As String
         While enu.MoveNext
             drv = enu.Current
@@ -81,9 +81,9 @@ Public Class clAbbreviation
     Public Shared Function usableAbbreviations(ByVal engineType As String) As String()
         clConfig.dsConfig.abbreviation.CaseSensitive = True
         Dim abs As New ArrayList
-        Dim i As DataView = New DataView(clConfig.dsConfig.abbreviation, "", "shortform", DataViewRowState.CurrentRows)
+        Dim view As DataView = New DataView(clConfig.dsConfig.abbreviation, "", "shortform", DataViewRowState.CurrentRows)
         Dim drv As DataRowView
-        Dim enu As IEnumerator = i.GetEnumerator()
+        Dim enu As IEnumerator = view.GetEnumerator()
         Dim elm As String
         Dim row As String = ""
         While enu.MoveNext

@@ -9,14 +9,13 @@ Public Class frmGlobalOptions
     End Sub
 
     Private [global] As New clGlobalOption
-    Private f As System.Drawing.Font
+    Private pendingFont As System.Drawing.Font
 
     Private Sub frmGlobalOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.lblFont.Text = [global].Font.Name & " " & [global].Font.Size
         Me.lblFont.ForeColor = [global].Color
-        ' f holds the pending font. It reaches [global] only when Save is pressed, so Cancel drops
-        ' it.
-        f = [global].Font
+        ' pendingFont reaches [global] only when Save is pressed, so Cancel drops it.
+        pendingFont = [global].Font
         txtPort.Text = [global].NetPort.ToString
         chkEnforceVocabulary.Checked = [global].ValidateText
         chkAutoSpellCheck.Checked = [global].AutoSpellCheck
@@ -26,14 +25,14 @@ Public Class frmGlobalOptions
     Private Sub btnFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFont.Click
         Dim fd As New FontDialog
         fd.ShowColor = True
-        fd.Font = f
+        fd.Font = pendingFont
         ' The label colour holds the pending colour, so reopening the font picker starts from the
         ' last pick, not the stored one.
         fd.Color = Me.lblFont.ForeColor
         If fd.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.lblFont.Text = fd.Font.Name & " " & fd.Font.Size
             Me.lblFont.ForeColor = fd.Color
-            f = fd.Font
+            pendingFont = fd.Font
         End If
     End Sub
 
@@ -58,7 +57,7 @@ Public Class frmGlobalOptions
         If [global].NetPort <> lport Then
             MessageBox.Show("Network port changes will not go into effect until JTalk is restarted", "Port Change Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
-        [global].Font = f
+        [global].Font = pendingFont
         [global].Color = Me.lblFont.ForeColor
         [global].NetPort = lport
         [global].ValidateText = chkEnforceVocabulary.Checked
@@ -68,7 +67,7 @@ Public Class frmGlobalOptions
         Me.Close()
     End Sub
 
-    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gbEnforceVocabulary.Enter
+    Private Sub gbEnforceVocabulary_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gbEnforceVocabulary.Enter
 
     End Sub
 End Class

@@ -13,7 +13,7 @@ Public Class frmPageOptions
 #End Region
 
 #Region "events"
-    Private Sub frmGlobalOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPageOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'copy the global options to the controls
         cbSpeakImmediate.Checked = [global].SpeakOnClick
         cbReplaceSelection.Checked = [global].SpeechToTypingArea

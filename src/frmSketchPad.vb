@@ -28,7 +28,7 @@ Public Class frmSketchPad
 
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
         'Starts writes in ink
-        MyClass.h = False
+        highlighting = False
         ipCanvas.EditingMode = InkOverlayEditingMode.Ink
         updateMode()
     End Sub
@@ -38,29 +38,29 @@ Public Class frmSketchPad
     End Sub
 
     Private Sub btnBlack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBlack.Click
-        c = btnBlack.BackColor
-        MyClass.h = False
+        penColor = btnBlack.BackColor
+        highlighting = False
         ipCanvas.EditingMode = InkOverlayEditingMode.Ink
         updateMode()
     End Sub
 
     Private Sub btnBlue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBlue.Click
-        c = btnBlue.BackColor
-        MyClass.h = False
+        penColor = btnBlue.BackColor
+        highlighting = False
         ipCanvas.EditingMode = InkOverlayEditingMode.Ink
         updateMode()
     End Sub
 
     Private Sub btnRed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRed.Click
-        c = btnRed.BackColor
-        MyClass.h = False
+        penColor = btnRed.BackColor
+        highlighting = False
         ipCanvas.EditingMode = InkOverlayEditingMode.Ink
         updateMode()
     End Sub
 
     Private Sub btnGreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGreen.Click
-        c = btnGreen.BackColor
-        MyClass.h = False
+        penColor = btnGreen.BackColor
+        highlighting = False
         ipCanvas.EditingMode = InkOverlayEditingMode.Ink
         updateMode()
     End Sub
@@ -70,7 +70,7 @@ Public Class frmSketchPad
         ' Delete mode keeps the pen already set, so callers switch EditingMode to Ink before
         ' calling here or this return skips the change.
         If (ipCanvas.EditingMode = InkOverlayEditingMode.Delete) Then Return
-        If (MyClass.h = True) Then 'highlighting
+        If (highlighting = True) Then 'highlighting
             ipCanvas.DefaultDrawingAttributes.PenTip = PenTip.Rectangle
             ' Ink units are hundredths of a millimetre, so the marker is a 1 mm by 7.5 mm
             ' rectangle.
@@ -86,8 +86,8 @@ Public Class frmSketchPad
             ' A 0.5 mm ball with pressure ignored gives every stroke the same width.
             ipCanvas.DefaultDrawingAttributes.Width = 50
             ipCanvas.DefaultDrawingAttributes.Height = 50
-            ' c keeps the last chosen colour through highlighting, so Write returns to it.
-            ipCanvas.DefaultDrawingAttributes.Color = c
+            ' penColor keeps the last chosen colour through highlighting, so Write returns to it.
+            ipCanvas.DefaultDrawingAttributes.Color = penColor
             ipCanvas.DefaultDrawingAttributes.RasterOperation = RasterOperation.CopyPen
             ipCanvas.DefaultDrawingAttributes.IgnorePressure = True
         End If
@@ -100,7 +100,7 @@ Public Class frmSketchPad
 
     Private Sub btnHighlight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHighlight.Click
         'Highlights
-        MyClass.h = True
+        highlighting = True
         ipCanvas.EditingMode = InkOverlayEditingMode.Ink
         updateMode()
     End Sub
@@ -131,7 +131,7 @@ Public Class frmSketchPad
 
     End Sub
 
-    Dim c As Color = Color.Black
-    Dim h As Boolean = False
+    Dim penColor As Color = Color.Black
+    Dim highlighting As Boolean = False
 
 End Class

@@ -66,10 +66,10 @@ Public Class mainform
 
         rowString = sCoOrds.Substring(0, sCoOrds.IndexOf(":"))
         colString = sCoOrds.Substring(sCoOrds.IndexOf(":") + 1)
-        colVal = Integer.Parse(rowString)
-        rowVal = Integer.Parse(colString)
+        rowVal = Integer.Parse(rowString)
+        colVal = Integer.Parse(colString)
 
-        Me.doAction_Button_Click(colVal, rowVal)
+        Me.doAction_Button_Click(rowVal, colVal)
     End Sub
 
     Private Sub doAction_Button_Click(ByVal r As Integer, ByVal c As Integer)
@@ -213,7 +213,7 @@ Public Class mainform
         Me.txtText.Focus()
     End Sub
 
-    Private Sub frmMainform_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub mainform_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         If Me.rows > 0 And Me.columns > 0 Then
             Me.showButtons()
         End If
@@ -458,13 +458,13 @@ Public Class mainform
 
         rowString = sCoOrds.Substring(0, sCoOrds.IndexOf(":"))
         colString = sCoOrds.Substring(sCoOrds.IndexOf(":") + 1)
-        colVal = Integer.Parse(rowString)
-        rowVal = Integer.Parse(colString)
+        rowVal = Integer.Parse(rowString)
+        colVal = Integer.Parse(colString)
 
-        If colVal >= 0 Then
-            Me.ctrlCommands.showButtonConfig(Me.page.name, colVal, rowVal)
+        If rowVal >= 0 Then
+            Me.ctrlCommands.showButtonConfig(Me.page.name, rowVal, colVal)
         Else
-            Me.ctrlCommands.showButtonConfig(Me.functionPage.name, colVal * -1, rowVal)
+            Me.ctrlCommands.showButtonConfig(Me.functionPage.name, rowVal * -1, colVal)
         End If
 
     End Sub
@@ -479,13 +479,13 @@ Public Class mainform
 
         rowString = sCoOrds.Substring(0, sCoOrds.IndexOf(":"))
         colString = sCoOrds.Substring(sCoOrds.IndexOf(":") + 1)
-        colVal = Integer.Parse(rowString)
-        rowVal = Integer.Parse(colString)
+        rowVal = Integer.Parse(rowString)
+        colVal = Integer.Parse(colString)
 
-        If colVal >= 0 Then
-            Me.ctrlCommands.copyButton(Me.page.name, colVal, rowVal)
+        If rowVal >= 0 Then
+            Me.ctrlCommands.copyButton(Me.page.name, rowVal, colVal)
         Else
-            Me.ctrlCommands.copyButton(Me.functionPage.name, colVal * -1, rowVal)
+            Me.ctrlCommands.copyButton(Me.functionPage.name, rowVal * -1, colVal)
         End If
 
     End Sub
@@ -500,13 +500,13 @@ Public Class mainform
 
         rowString = sCoOrds.Substring(0, sCoOrds.IndexOf(":"))
         colString = sCoOrds.Substring(sCoOrds.IndexOf(":") + 1)
-        colVal = Integer.Parse(rowString)
-        rowVal = Integer.Parse(colString)
+        rowVal = Integer.Parse(rowString)
+        colVal = Integer.Parse(colString)
 
-        If colVal >= 0 Then
-            Me.ctrlCommands.pasteButton(Me.page.name, colVal, rowVal)
+        If rowVal >= 0 Then
+            Me.ctrlCommands.pasteButton(Me.page.name, rowVal, colVal)
         Else
-            Me.ctrlCommands.pasteButton(Me.functionPage.name, colVal * -1, rowVal)
+            Me.ctrlCommands.pasteButton(Me.functionPage.name, rowVal * -1, colVal)
         End If
 
     End Sub
