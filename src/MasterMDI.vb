@@ -1,6 +1,3 @@
-Imports antelope.voiceinterface
-Imports System.Runtime.InteropServices
-
 Partial Public Class MasterMDI
 
     'This call is required by the Windows Form Designer.
@@ -239,7 +236,6 @@ Partial Public Class MasterMDI
                 End If
             Next
         End If
-        Dim s As String
         ' Remote displays are stacked from the top at 120 high and stretched to the client width
         ' less 5. The main form fills what remains below them.
         Dim logSize As New Size(100, 120)
@@ -248,7 +244,6 @@ Partial Public Class MasterMDI
         Dim iLastTop As Integer = 0
         For Each frm In MdiChildren
             If frm.Visible Then
-                s = frm.GetType.ToString
                 If frm.GetType.ToString = "antelope.jtalk.frmRemoteDisplay" Then
                     frm.WindowState = FormWindowState.Normal
                     frm.Size = logSize
@@ -263,7 +258,6 @@ Partial Public Class MasterMDI
         Dim htMainH As Integer
         For Each frm In MdiChildren
             If frm.Visible Then
-                s = frm.GetType.ToString
                 If frm.GetType.ToString = "antelope.jtalk.mainform" Then
                     frm.WindowState = FormWindowState.Normal
                     frm.Size = windSize

@@ -42,25 +42,17 @@ Public Class UpdateChecker
             ' as a difference. Spaces are kept.
             str = str.Replace(Chr(10), "")
             str = str.Replace(Chr(13), "")
-            Dim c As New controller()
-
-            Dim objArray(-1) As Object
             'don't want to go directly to the show methods because control will try to free itself before ShowDialog is called.
             If str <> controller.version Then
-                Dim dlg As New dEventThrower(AddressOf showUpdatesExist)
-                controller.masterInvoke.Invoke(dlg, objArray)
+                controller.masterInvoke.Invoke(New dEventThrower(AddressOf showUpdatesExist))
             Else
                 If alertCannotConnect Then
-                    Dim dlg2 As New dEventThrower(AddressOf showNoUpdatesExist)
-                    controller.masterInvoke.Invoke(dlg2, objArray)
+                    controller.masterInvoke.Invoke(New dEventThrower(AddressOf showNoUpdatesExist))
                 End If
             End If
         Catch ex As Exception
             If alertCannotConnect Then
-                Dim c As New controller()
-                Dim dlg3 As New dEventThrower(AddressOf showUpdateURLFailed)
-                Dim objArray(-1) As Object
-                controller.masterInvoke.Invoke(dlg3, objArray)
+                controller.masterInvoke.Invoke(New dEventThrower(AddressOf showUpdateURLFailed))
             End If
             'there must have been something wrong with the network.
         End Try

@@ -2,11 +2,11 @@ Imports System.Data
 Imports antelope.jtalk.userConfig
 
 'old version of data table
+''' <summary>
+''' This uses the same button141 table as clButtonInfo, so both classes read and write the same
+''' row for a cell.
+''' </summary>
 Public Class buttonInfo
-    ''' <summary>
-    ''' This uses the same button141 table as clButtonInfo, so both classes read and write the
-    ''' same row for a cell.
-    ''' </summary>
     Dim config As New clConfig
     Dim globalOptions As New clGlobalOption
     Dim vpage As String

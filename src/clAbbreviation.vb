@@ -19,7 +19,7 @@ Public Class clAbbreviation
         Me.engine = engineType
 
         ' Called only so that the row exists after construction.
-        Dim tmp As abbreviationRow = Me.getRow()
+        Me.getRow()
     End Sub
 
     '// shortform of the abbreviation (primary key)

@@ -149,10 +149,8 @@ Public Class clButtonInfo
             Try
                 tmp = New clColor(Me.datarow.backcolor)
             Catch ex As StrongTypingException
-                Dim bt As New System.Windows.Forms.Button
                 Dim d As New clColor(Control.DefaultBackColor)
                 d.saveChanges()
-                bt = Nothing
                 tmp = d
             End Try
             Return tmp.color

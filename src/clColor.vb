@@ -52,13 +52,12 @@ Public Class clColor
         Dim rows As DataRow() = clConfig.dsConfig.color.Select("", "colorID DESC")
         If rows.Length = 0 Then Return 0
         Dim row As colorRow = CType(rows(0), colorRow)
-        Return (row.colorID)
+        Return row.colorID
     End Function
 
     Private Function getNextColorID() As Long
         ' IDs are max + 1 and gaps are never reused. For example, existing IDs 3 and 7 give 8.
-        Dim pk As Long = getLastColorID() + 1
-        Return pk
+        Return getLastColorID() + 1
     End Function
 
     Private Sub addRow(ByVal clr As Color)

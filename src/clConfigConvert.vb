@@ -105,41 +105,30 @@ Public Class clConfigConvert
     ''' </summary>
     Private Shared Function getLastFontID_1_41() As Long
         Dim rows() As DataRow
-        Dim result As Long
 
         rows = clConfig.dsConfig.font.Select("", "fontID DESC")
         If rows.Length = 0 Then
             Return 0
         Else
-            result = CType(rows(0), userConfig.fontRow).fontID
+            Return CType(rows(0), userConfig.fontRow).fontID
         End If
-
-        Return result
     End Function
 
     Private Shared Function getNextFontID_1_41() As Long
-        Dim result As Long
-
-        result = getLastFontID_1_41()
-
-        result += 1
-        Return result
+        Return getLastFontID_1_41() + 1
     End Function
 
     Private Shared Function getFontID_1_41(ByVal fnt As Font) As Long
         Dim rows() As DataRow
-        Dim result As Long
 
         ' Looks the font up by its serialized text. Returns -1 when there is no match; if several
         ' rows match, the first one is used.
-        rows = clConfig.dsConfig.font.Select(("font = '" + util.quoteString(util.serializeFont(fnt)) + "'"))
+        rows = clConfig.dsConfig.font.Select("font = '" + util.quoteString(util.serializeFont(fnt)) + "'")
         If rows.Length > 0 Then
-            result = CType(rows(0), userConfig.fontRow).fontID
+            Return CType(rows(0), userConfig.fontRow).fontID
         Else
             Return -1
         End If
-
-        Return result
     End Function
 
     ''' <summary>
@@ -168,39 +157,28 @@ Public Class clConfigConvert
     ''' </summary>
     Private Shared Function getLastColorID_1_41() As Long
         Dim rows() As DataRow
-        Dim result As Long
 
         rows = clConfig.dsConfig.color.Select("", "colorID DESC")
         If rows.Length = 0 Then
             Return 0
         Else
-            result = CType(rows(0), userConfig.colorRow).colorID
+            Return CType(rows(0), userConfig.colorRow).colorID
         End If
-
-        Return result
     End Function
 
     Private Shared Function getNextColorID_1_41() As Long
-        Dim result As Long
-
-        result = getLastColorID_1_41()
-
-        result += 1
-        Return result
+        Return getLastColorID_1_41() + 1
     End Function
 
     Private Shared Function getColorID_1_41(ByVal clr As Color) As Long
         Dim rows() As DataRow
-        Dim result As Long
 
-        rows = clConfig.dsConfig.color.Select(("color = '" + util.quoteString(util.serializeColor(clr)) + "'"))
+        rows = clConfig.dsConfig.color.Select("color = '" + util.quoteString(util.serializeColor(clr)) + "'")
         If rows.Length > 0 Then
-            result = CType(rows(0), userConfig.colorRow).colorID
+            Return CType(rows(0), userConfig.colorRow).colorID
         Else
             Return -1
         End If
-
-        Return result
     End Function
 
     ''' <summary>

@@ -242,12 +242,9 @@ Public Class clExportImport
             Catch ex As StrongTypingException
                 ' A missing backcolor is replaced by the control default back colour, saved as a
                 ' colour row.
-                Dim bg As Button = New Button
                 Dim clr As New clColor(Control.DefaultBackColor)
                 clr.saveChanges()
                 row.backcolor = clr.colorID
-                bg = Nothing
-                clr = Nothing
             End Try
             Try
                 row.Image = rowConfig.Image
@@ -341,7 +338,7 @@ Public Class clExportImport
         If rows.Length = 0 Then
             Return ""
         End If
-        Return CStr(CType(rows(0), DataRow)("value"))
+        Return CStr(rows(0)("value"))
     End Function
 
     ''' <summary>

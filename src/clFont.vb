@@ -43,9 +43,7 @@ Public Class clFont
         End If
     End Function
     Private Function getNextFontID() As Long
-        Dim lFontID As Long
-        lFontID = getLastFontID() + 1
-        Return lFontID
+        Return getLastFontID() + 1
     End Function
     Private Sub addRow(ByVal fnt As Font)
         Dim row As userConfig.fontRow

@@ -86,7 +86,7 @@ Public Class clPage
         Dim rows() As System.Data.DataRow = clConfig.dsConfig.page.Select("", "title")
 
         For Each rowPage In rows
-            If (((CType(rowPage, userConfig.pageRow).title) <> "FUNCTION CONFIGURATION HOME - DO NOT EDIT") And ((CType(rowPage, userConfig.pageRow).title.Trim()) <> "")) Then
+            If CType(rowPage, userConfig.pageRow).title <> "FUNCTION CONFIGURATION HOME - DO NOT EDIT" And CType(rowPage, userConfig.pageRow).title.Trim() <> "" Then
                 arPages.Add(CType(rowPage, userConfig.pageRow).title)
             End If
         Next

@@ -18,7 +18,7 @@ Public Class clSAPI
 
     Public Property voice() As String Implements iVoice.voice
         Get
-            Return CType(speech.Voice, ISpeechObjectToken).GetDescription(0)
+            Return speech.Voice.GetDescription(0)
         End Get
         Set(ByVal Value As String)
             Dim myVoice As ISpeechObjectToken
@@ -69,9 +69,7 @@ Public Class clSAPI
 
     Public Function makeSafe(ByVal txt As String) As String Implements iVoice.makeSafe
         ' This stops user text from being read as XML tags under SVSFIsXML.
-        Dim out As String = txt.Replace("<", "")
-        txt = out.Replace(">", "")
-        Return txt
+        Return txt.Replace("<", "").Replace(">", "")
     End Function
 
     Public Sub speakraw(ByVal txt As String) Implements iVoice.speakraw

@@ -22,10 +22,10 @@ Public Class clSAPI4
             For i = 1 To speech.CountEngines
                 If Value = getVoiceName(i) Then
                     Me.voiceIndex = i
-                    speech.SuppressExceptions = CType(1, Short)
+                    speech.SuppressExceptions = 1
                     speech.CurrentMode = Me.voiceIndex
-                    speech.SuppressExceptions = CType(0, Short)
-                    speech.Initialized = CType(1, Short)
+                    speech.SuppressExceptions = 0
+                    speech.Initialized = 1
                 End If
             Next i
 
@@ -94,7 +94,7 @@ Public Class clSAPI4
         Me.voiceIndex = 1
         If speech.MaxVolumeLeft > speech.MaxVolumeRight Then volumeLevel = speech.VolumeLeft Else volumeLevel = speech.VolumeRight
 
-        speech.Initialized = CType(1, Short)
+        speech.Initialized = 1
         speech.Speak("")
     End Sub
 

@@ -102,8 +102,7 @@ Public Class clViaVoice
     Public Function makeSafe(ByVal txt As String) As String Implements iVoice.makeSafe
         ' Backquote starts the inline codes that speakSpelling sends, so user text has it replaced
         ' with an apostrophe.
-        Dim out As String = txt.Replace("`", "'")
-        Return out
+        Return txt.Replace("`", "'")
     End Function
 
     Public Sub speakraw(ByVal txt As String) Implements iVoice.speakraw
@@ -122,7 +121,7 @@ Public Class clViaVoice
             ' A space adds `p1200 and restarts the count. Any other character gets `p400 before
             ' it, plus another after every third character of a word. In "abcd ef", the extra one
             ' follows "c".
-            If ch = CChar(" ") Then
+            If ch = " "c Then
                 i = 0
                 eciAddText(ecihandle, "`p1200")
             Else

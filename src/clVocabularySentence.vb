@@ -87,9 +87,7 @@ Public Class clVocabularySentence
         End If
     End Function
     Private Function getNextOrder() As Long
-        Dim lOrder As Long
-        lOrder = getLastOrder() + 1
-        Return lOrder
+        Return getLastOrder() + 1
     End Function
 
 

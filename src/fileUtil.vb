@@ -110,7 +110,7 @@ Public Class FileUtil
 
         Try
             fs = New FileStream(filename, FileMode.Open)
-            bytes = CType(Array.CreateInstance(GetType(Byte), fs.Length), Byte())
+            ReDim bytes(CInt(fs.Length) - 1)
             fs.Read(bytes, 0, bytes.Length)
             fs.Close()
             Return Convert.ToBase64String(bytes)

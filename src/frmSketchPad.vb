@@ -70,7 +70,7 @@ Public Class frmSketchPad
         ' Delete mode keeps the pen already set, so callers switch EditingMode to Ink before
         ' calling here or this return skips the change.
         If (ipCanvas.EditingMode = InkOverlayEditingMode.Delete) Then Return
-        If (highlighting = True) Then 'highlighting
+        If highlighting Then
             ipCanvas.DefaultDrawingAttributes.PenTip = PenTip.Rectangle
             ' Ink units are hundredths of a millimetre, so the marker is a 1 mm by 7.5 mm
             ' rectangle.

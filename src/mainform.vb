@@ -125,7 +125,7 @@ Public Class mainform
         ElseIf e.KeyCode = Keys.Enter And e.Modifiers = 0 Then
             Me.txtText.Focus()
             Me.spCommands.speakAll()
-        ElseIf e.KeyCode = Keys.A And CType(e.Modifiers, Keys) = Keys.Control Then
+        ElseIf e.KeyCode = Keys.A And e.Modifiers = Keys.Control Then
             Me.display.selectAll()
         Else
             Exit Sub

@@ -79,7 +79,7 @@ Public Class tts
         End Try
 
         If engines.Count = 0 Then
-            MessageBox.Show(("Could not initialize any voices.  Consider installing SAPI 5."), "Initialization Error", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Could not initialize any voices.  Consider installing SAPI 5.", "Initialization Error", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
             Application.ExitThread()
         End If
 
@@ -195,10 +195,10 @@ Public Class tts
                 Next
                 ' Only unmatched text passes through the engine's makeSafe. Expansions are
                 ' appended as stored, so a longform can carry engine markup.
-                sb.Append(speech.makeSafe(CStr(Mid(strIn, mc(i).Index + 1, mc(i + 1).Index - mc(i).Index))))
+                sb.Append(speech.makeSafe(Mid(strIn, mc(i).Index + 1, mc(i + 1).Index - mc(i).Index)))
 
             Else
-                sb.Append(speech.makeSafe(CStr(Mid(strIn, mc(i).Index + 1))))
+                sb.Append(speech.makeSafe(Mid(strIn, mc(i).Index + 1)))
             End If
 nextWord:
         Next
