@@ -15,7 +15,7 @@ Public Class RemoteDisplay
     Private Delegate Sub dNull() ' Null delegate
     Private Delegate Sub dEpStr(ByVal ep As IPEndPoint, ByVal s As String) ' Endpoint String delegate
     Private Delegate Sub dII(ByVal i1 As Integer, ByVal i2 As Integer) ' Two integer delegate
-    Private Delegate Sub dIIIStr(ByVal i1 As Integer, ByVal i2 As Integer, ByVal i3 As Integer, ByVal s As String) ' Two integer string
+    Private Delegate Sub dIIIStr(ByVal i1 As Integer, ByVal i2 As Integer, ByVal i3 As Integer, ByVal s As String) ' Three integer string delegate
     Private Delegate Sub dListen() ' Listen delegate
 
     Dim ctrl As New controller ' Master Controller

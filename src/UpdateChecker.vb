@@ -40,8 +40,8 @@ Public Class UpdateChecker
             Dim str As String = util.byte2string(b)
             ' Line breaks are removed so a trailing newline in the published file is not seen
             ' as a difference. Spaces are kept.
-            str = str.Replace(Chr(10), "")
-            str = str.Replace(Chr(13), "")
+            str = str.Replace(ControlChars.Lf, "")
+            str = str.Replace(ControlChars.Cr, "")
             'don't want to go directly to the show methods because control will try to free itself before ShowDialog is called.
             If str <> controller.version Then
                 controller.masterInvoke.Invoke(New dEventThrower(AddressOf showUpdatesExist))

@@ -49,7 +49,7 @@ Public Class frmGlobalOptions
             ' range check below.
             lport = 0
         End Try
-        If lport < 1 Or lport > 65535 Then
+        If lport < 1 Or lport > Net.IPEndPoint.MaxPort Then
             MessageBox.Show("Port number must be between 1 and 65535", "Invalid Port Number", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If

@@ -158,8 +158,8 @@ Public Class RemoteDisplayConnection
             sb.Append("A user at IP address ")
             sb.Append(ep.Address.ToString)
             sb.Append(" wishes to view your text.")
-            sb.Append(Chr(13))
-            sb.Append(Chr(10))
+            sb.Append(ControlChars.Cr)
+            sb.Append(ControlChars.Lf)
             sb.Append("Do you want to allow this connection?")
             dr = MessageBox.Show(sb.ToString, "Allow remote display connection?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If dr = Windows.Forms.DialogResult.Yes Then

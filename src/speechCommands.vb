@@ -43,10 +43,10 @@ Public Class speechCommands
     Public Sub speakCurrentLine()
         Dim e As Integer
         Dim s As Integer = display.selectionStart
-        Dim l As Integer = display.value.Substring(0, s).LastIndexOf(Chr(10)) + 1
+        Dim l As Integer = display.value.Substring(0, s).LastIndexOf(ControlChars.Lf) + 1
         Dim strSpeak As String
         Dim ln As String = display.value.Substring(l)
-        e = ln.IndexOf(Chr(13))
+        e = ln.IndexOf(ControlChars.Cr)
         If e < 0 Then e = ln.Length
         strSpeak = ln.Substring(0, e)
         If speakable(strSpeak) Then

@@ -72,7 +72,7 @@ Public Class speechDisplay
     End Sub
 
     Public Sub breakText()
-        strText.Replace(".  ", "." & Chr(13) & Chr(10))
+        strText.Replace(".  ", "." & ControlChars.CrLf)
         iSelectionStart = 0
         iSelectionLength = 0
         throwTextChanged()

@@ -148,7 +148,7 @@ Public Class util
         Dim sEndPoint As IPEndPoint
         Try
             iPort = Integer.Parse(sPort)
-            If iPort < 1 Or iPort >65535 Then Return False
+            If iPort < 1 Or iPort > IPEndPoint.MaxPort Then Return False
             sEndPoint = getEndpointFromString(s)
         Catch ex As Exception
             Return False
