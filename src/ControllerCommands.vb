@@ -196,9 +196,9 @@ Public Class ControllerCommands
     Public Sub addPage()
         doLogin()
         If login.loggedIn = False Then Return
-        Dim page As New frmNewPage()        
-        page.ShowDialog()
-        page.Dispose()
+        Dim dialog As New frmNewPage()        
+        dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Public Sub setPassword()
