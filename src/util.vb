@@ -130,7 +130,9 @@ Public Class util
             h = CInt(i.Height * hratio)
         End If
 
-        Return i.GetThumbnailImage(w, h, Nothing, Nothing)
+        ' A thumbnail needs at least one pixel each way; a button too small for now gets its
+        ' picture again at the next resize.
+        Return i.GetThumbnailImage(Math.Max(w, 1), Math.Max(h, 1), Nothing, Nothing)
     End Function
 
     Public Shared Function isValidAddress(ByVal s As String) As Boolean

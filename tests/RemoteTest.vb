@@ -35,6 +35,22 @@ Public Class RemoteTest
         waitFor(Function() ui(Function() shown.Text) = "hello")
         closeMirror(mirror)
     End Sub
+
+    <Fact>
+    Public Sub TheMirrorOpensWhileTheHomePageShowsAPicture()
+        freshStart()
+        Dim picture As String = IO.Path.GetTempFileName()
+        Using b As New Bitmap(4, 4)
+            b.Save(picture, Imaging.ImageFormat.Png)
+        End Using
+        ui(Sub()
+               cell("Home", 0, 0).image = picture
+               controller.ctrlCommands.switchPage("Home")
+           End Sub)
+        Dim mirror As frmRemoteDisplay = openMirror()
+        Assert.True(ui(Function() mirror.Visible AndAlso main().Visible AndAlso pageButton(0, 0).Image IsNot Nothing))
+        closeMirror(mirror)
+    End Sub
 End Class
 
 <Collection("program")>
