@@ -9,9 +9,7 @@ Public Class ExportImportTest
     ''' <summary>Puts a picture on the Home page's first button and adds a page "Food".</summary>
     Private Sub makeConfiguration()
         Dim picture As String = IO.Path.Combine(folder, "dot.png")
-        Using b As New Bitmap(4, 4)
-            b.Save(picture, Imaging.ImageFormat.Png)
-        End Using
+        writePicture(picture)
         ui(Sub()
                Dim home As New clPage("Home")
                home(0, 0).text = "Pic"

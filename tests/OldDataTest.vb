@@ -6,9 +6,7 @@ Public Class OldDataTest
         Dim folder As String = newDataFolder()
         Dim picture As String = IO.Path.Combine(folder, "dot.png")
         IO.Directory.CreateDirectory(IO.Path.Combine(folder, "JTalk"))
-        Using b As New Bitmap(4, 4)
-            b.Save(picture, Imaging.ImageFormat.Png)
-        End Using
+        writePicture(picture)
         Dim font As New Font("Serif", 14)
         IO.File.WriteAllText(IO.Path.Combine(folder, "JTalk", "JTalk.xml"),
             "<userConfig xmlns=""http://tempuri.org/userConfig.xsd"">" &

@@ -40,9 +40,7 @@ Public Class RemoteTest
     Public Sub TheMirrorOpensWhileTheHomePageShowsAPicture()
         freshStart()
         Dim picture As String = IO.Path.GetTempFileName()
-        Using b As New Bitmap(4, 4)
-            b.Save(picture, Imaging.ImageFormat.Png)
-        End Using
+        writePicture(picture)
         ui(Sub()
                cell("Home", 0, 0).image = picture
                controller.ctrlCommands.switchPage("Home")

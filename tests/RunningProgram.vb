@@ -158,6 +158,13 @@ Friend Module RunningProgram
         Return CType(main().Controls.Find(row & ":" & column, True)(0), Button)
     End Function
 
+    ''' <summary>Writes a small picture, a 4x4 PNG, to the path.</summary>
+    Friend Sub writePicture(ByVal path As String)
+        Using b As New Bitmap(4, 4)
+            b.Save(path, Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+
     ''' <summary>The texts of the frame's status bar: remote users, then login.</summary>
     Friend Function status() As String()
         Return ui(Function() find(Of StatusBar)(master(), "sbStatus").Panels.Cast(Of StatusBarPanel).Take(2).Select(Function(p) p.Text).ToArray())
